@@ -1,0 +1,66 @@
+Imports System.Net
+Imports System.Net.Http
+Imports System.Text.RegularExpressions
+Imports Xunit
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Drives the running site (SITE_URL) as a browser does: GET, postback of a page's form with its
+''' hidden fields and the clicked button's name, cookies and redirects.
+''' </summary>
+Public Class Browser
+    Public Shared ReadOnly Root As New Uri(If(Environment.GetEnvironmentVariable("SITE_URL"), "http://127.0.0.1:8181/"))
+    Private ReadOnly _client As HttpClient
+    Public Property Url As Uri
+    Public Property Html As String = ""
+
+    Public Sub New()
+        _client = New HttpClient(New HttpClientHandler With {.CookieContainer = New CookieContainer(), .AllowAutoRedirect = True})
+        _client.Timeout = TimeSpan.FromMinutes(5)
+    End Sub
+
+    Public Function [Get](path As String) As String
+        Return Send(New HttpRequestMessage(HttpMethod.Get, New Uri(Root, path)))
+    End Function
+
+    Private Function Send(request As HttpRequestMessage) As String
+        Dim response = _client.Send(request)
+        Url = response.RequestMessage.RequestUri
+        Html = response.Content.ReadAsStringAsync().Result
+        Assert.DoesNotContain("Application Exception", Html)
+        Return Html
+    End Function
+
+    ''' <summary>The form name of the control whose ID is given, as the page rendered it.</summary>
+    Public Function Name(id As String) As String
+        Dim m = Regex.Match(Html, "name=""([^""]*\$" & Regex.Escape(id) & ")""")
+        Assert.True(m.Success, "no control " & id & " on " & Url.ToString())
+        Return m.Groups(1).Value
+    End Function
+
+    ''' <summary>
+    ''' Posts the page back: its hidden fields, the given values by control ID, the clicked button
+    ''' and any files (control ID, file name, bytes).
+    ''' </summary>
+    Public Function Click(button As String, ParamArray values As Object()) As String
+        Dim form As New MultipartFormDataContent()
+        For Each m As Match In Regex.Matches(Html, "<input type=""hidden"" name=""([^""]*)"" id=""[^""]*"" value=""([^""]*)""")
+            form.Add(New StringContent(WebUtility.HtmlDecode(m.Groups(2).Value)), m.Groups(1).Value)
+        Next
+        Dim i As Integer = 0
+        While i < values.Length
+            If TypeOf values(i + 1) Is Byte() Then
+                form.Add(New ByteArrayContent(CType(values(i + 2), Byte())), Name(CStr(values(i))), CStr(values(i + 1)))
+                i += 3
+            Else
+                form.Add(New StringContent(CStr(values(i + 1))), Name(CStr(values(i))))
+                i += 2
+            End If
+        End While
+        Dim buttonName As String = Name(button)
+        form.Add(New StringContent("x"), buttonName)
+        Dim action = Regex.Match(Html, "<form [^>]*action=""([^""]*)""").Groups(1).Value
+        Return Send(New HttpRequestMessage(HttpMethod.Post, New Uri(Url, WebUtility.HtmlDecode(action))) With {.Content = form})
+    End Function
+End Class
