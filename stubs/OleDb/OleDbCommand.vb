@@ -1,6 +1,7 @@
 ' Stand-in for OLE DB's command over SQLite (see OleDbConnection.vb). Values bind by position as
 ' OLE DB binds them: the n-th value added fills the n-th placeholder, "?" or "@anything".
 ' Access's "SELECT TOP n ..." runs as "SELECT ... LIMIT n".
+Imports System.Collections.Generic
 Imports System.Data.Common
 Imports System.Text.RegularExpressions
 Imports Mono.Data.Sqlite
@@ -98,39 +99,54 @@ Namespace Global.System.Data.OleDb
     End Class
 
     ''' <summary>
-    ''' Rows of a query: Read, Item by name or index, HasRows and Close.
+    ''' Rows of a query: Read, Item by name or index, HasRows and Close. The rows are read at once
+    ''' and the SQLite statement closed, so a reader the page leaves open holds no lock.
     ''' </summary>
     Public Class OleDbDataReader
-        Private ReadOnly _reader As SqliteDataReader
+        Private ReadOnly _names As New List(Of String)
+        Private ReadOnly _rows As New List(Of Object())
+        Private _current As Integer = -1
 
         Friend Sub New(reader As SqliteDataReader)
-            _reader = reader
+            Using reader
+                For i As Integer = 0 To reader.FieldCount - 1
+                    _names.Add(reader.GetName(i))
+                Next
+                While reader.Read()
+                    Dim row(reader.FieldCount - 1) As Object
+                    reader.GetValues(row)
+                    _rows.Add(row)
+                End While
+            End Using
         End Sub
 
         Public Function Read() As Boolean
-            Return _reader.Read()
+            _current += 1
+            Return _current < _rows.Count
         End Function
 
         Default Public ReadOnly Property Item(name As String) As Object
             Get
-                Return _reader(name)
+                Dim index As Integer = _names.FindIndex(Function(n) String.Equals(n, name, StringComparison.OrdinalIgnoreCase))
+                If index < 0 Then Throw New IndexOutOfRangeException(name)
+                Return Item(index)
             End Get
         End Property
 
         Default Public ReadOnly Property Item(index As Integer) As Object
             Get
-                Return _reader(index)
+                If _current < 0 OrElse _current >= _rows.Count Then Throw New InvalidOperationException("No current row")
+                Return _rows(_current)(index)
             End Get
         End Property
 
         Public ReadOnly Property HasRows As Boolean
             Get
-                Return _reader.HasRows
+                Return _rows.Count > 0
             End Get
         End Property
 
         Public Sub Close()
-            _reader.Close()
         End Sub
     End Class
 

@@ -28,7 +28,7 @@ Public Class Browser
         Dim response = _client.Send(request)
         Url = response.RequestMessage.RequestUri
         Html = response.Content.ReadAsStringAsync().Result
-        Assert.DoesNotContain("Application Exception", Html)
+        Assert.False(Html.Contains("Application Exception"), Url.ToString() & ": " & Regex.Match(Html, "exceptionMessage"">([^<]*)").Groups(1).Value)
         Return Html
     End Function
 
@@ -46,11 +46,12 @@ Public Class Browser
     Public Function Click(button As String, ParamArray values As Object()) As String
         Dim form As New MultipartFormDataContent()
         For Each m As Match In Regex.Matches(Html, "<input type=""hidden"" name=""([^""]*)"" id=""[^""]*"" value=""([^""]*)""")
+            If m.Groups(1).Value = "__EVENTTARGET" Then Continue For
             form.Add(New StringContent(WebUtility.HtmlDecode(m.Groups(2).Value)), m.Groups(1).Value)
         Next
         Dim i As Integer = 0
         While i < values.Length
-            If TypeOf values(i + 1) Is Byte() Then
+            If i + 2 < values.Length AndAlso TypeOf values(i + 2) Is Byte() Then
                 form.Add(New ByteArrayContent(CType(values(i + 2), Byte())), Name(CStr(values(i))), CStr(values(i + 1)))
                 i += 3
             Else
@@ -58,9 +59,27 @@ Public Class Browser
                 i += 2
             End If
         End While
-        Dim buttonName As String = Name(button)
-        form.Add(New StringContent("x"), buttonName)
+        Dim link = Regex.Match(Html, "__doPostBack\((?:'|&#39;)([^'&]*\$" & Regex.Escape(button) & "(?:\$ctl\d+)?)(?:'|&#39;)")
+        If link.Success Then
+            form.Add(New StringContent(link.Groups(1).Value), "__EVENTTARGET")
+        Else
+            form.Add(New StringContent("x"), Name(button))
+        End If
         Dim action = Regex.Match(Html, "<form [^>]*action=""([^""]*)""").Groups(1).Value
         Return Send(New HttpRequestMessage(HttpMethod.Post, New Uri(Url, WebUtility.HtmlDecode(action))) With {.Content = form})
     End Function
 End Class
+
+''' <summary>Members registered through the site's own Register page.</summary>
+Public Module Members
+    Public Function Register(name As String, Optional password As String = "secret1") As Browser
+        Dim b As New Browser()
+        b.Get("Account/Register.aspx")
+        b.Click("StepNextButtonButton", "UserName", name, "Password", password, "ConfirmPassword", password)
+        Return b
+    End Function
+
+    Public Function Unique(prefix As String) As String
+        Return prefix & Guid.NewGuid().ToString("N").Substring(0, 8)
+    End Function
+End Module
