@@ -64,7 +64,7 @@ Public Class postsAdd
             'load the page
         Else
             'redirect tp start page
-            Response.Redirect("PostsAdd.aspx")
+            Response.Redirect("postsAdd.aspx")
         End If
 
         ' CInt rounds half to even before the test, so 2.5 gives 2 and an angry face, while 2.6
@@ -182,7 +182,7 @@ Public Class postsAdd
         cmdAddRatings.Dispose()
         conAddRatings.Dispose()
 
-        Response.Redirect("PostsAdd.aspx?id=" & Request.QueryString("id"))
+        Response.Redirect("postsAdd.aspx?id=" & Request.QueryString("id"))
 
 
     End Sub

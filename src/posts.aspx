@@ -1,0 +1,41 @@
+<%@ Page Title="Posts" Language="vb" MasterPageFile="~/Site.Master" AutoEventWireup="false"
+    CodeBehind="posts.aspx.vb" Inherits="Web_2._0_IXVIVAN___X6_Experts_Web_Application.posts" %>
+
+<asp:Content ID="HeaderContent" runat="server" ContentPlaceHolderID="HeadContent">
+</asp:Content>
+<asp:Content ID="BodyContent" runat="server" ContentPlaceHolderID="MainContent">
+    <asp:FormView ID="FormView1" runat="server" DataKeyNames="DiscussionID" DataSourceID="SqlDataSource2">
+        <ItemTemplate>
+            <h2><asp:Label ID="TitleLabel" runat="server" Text='<%# Eval("Title") %>' /></h2>
+            Started on <asp:Label ID="DateCreatedLabel" runat="server" Text='<%# Eval("DateCreated") %>' />
+        </ItemTemplate>
+    </asp:FormView>
+    <asp:SqlDataSource ID="SqlDataSource2" runat="server" ConnectionString="<%$ ConnectionStrings:ConnectionString %>"
+        ProviderName="<%$ ConnectionStrings:ConnectionString.ProviderName %>"
+        SelectCommand="SELECT DiscussionID, Title, DateCreated FROM Discussion WHERE DiscussionID = ?">
+        <SelectParameters>
+            <asp:QueryStringParameter Name="id" QueryStringField="id" Type="Int32" />
+        </SelectParameters>
+    </asp:SqlDataSource>
+    <asp:ListView ID="ListView1" runat="server" DataSourceID="SqlDataSource1">
+        <ItemTemplate>
+            <div class="post">
+                <p><asp:Label ID="PostBodyLabel" runat="server" Text='<%# Eval("PostBody") %>' /></p>
+                Posted by <asp:HyperLink ID="UsernameHyperLink" runat="server" NavigateUrl='<%# Eval("Username", "UserProfileView.aspx?Username={0}") %>' Text='<%# Eval("Username") %>' />
+                on <asp:Label ID="DatePostedLabel" runat="server" Text='<%# Eval("DatePosted") %>' />
+                at <asp:Label ID="TimePostedLabel" runat="server" Text='<%# Eval("TimePosted") %>' />
+            </div>
+        </ItemTemplate>
+        <EmptyDataTemplate>No posts yet.</EmptyDataTemplate>
+        <LayoutTemplate>
+            <div runat="server" id="itemPlaceholder" />
+        </LayoutTemplate>
+    </asp:ListView>
+    <asp:SqlDataSource ID="SqlDataSource1" runat="server" ConnectionString="<%$ ConnectionStrings:ConnectionString %>"
+        ProviderName="<%$ ConnectionStrings:ConnectionString.ProviderName %>"
+        SelectCommand="SELECT Posts.PostID, Posts.PostBody, Posts.DatePosted, Posts.TimePosted, Posts.DiscussionIDFK, Discussion.Title, Users.Username FROM (Posts INNER JOIN Users ON Posts.UserIDFK = Users.pId) INNER JOIN Discussion ON Posts.DiscussionIDFK = Discussion.DiscussionID WHERE Posts.DiscussionIDFK = ? ORDER BY Posts.PostID">
+        <SelectParameters>
+            <asp:QueryStringParameter Name="id" QueryStringField="id" Type="Int32" />
+        </SelectParameters>
+    </asp:SqlDataSource>
+</asp:Content>

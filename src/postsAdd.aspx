@@ -1,0 +1,54 @@
+<%@ Page Title="Posts" Language="vb" MasterPageFile="~/Site.Master" AutoEventWireup="false"
+    CodeBehind="postsAdd.aspx.vb" Inherits="Web_2._0_IXVIVAN___X6_Experts_Web_Application.postsAdd" %>
+
+<asp:Content ID="HeaderContent" runat="server" ContentPlaceHolderID="HeadContent">
+</asp:Content>
+<asp:Content ID="BodyContent" runat="server" ContentPlaceHolderID="MainContent">
+    <asp:ToolkitScriptManager ID="ToolkitScriptManager1" runat="server" />
+    <asp:FormView ID="FormView1" runat="server" DataKeyNames="DiscussionID" DataSourceID="SqlDataSource2">
+        <ItemTemplate>
+            <h2><asp:Label ID="TitleLabel" runat="server" Text='<%# Eval("Title") %>' /></h2>
+            Started on <asp:Label ID="DateCreatedLabel" runat="server" Text='<%# Eval("DateCreated") %>' />
+        </ItemTemplate>
+    </asp:FormView>
+    <asp:SqlDataSource ID="SqlDataSource2" runat="server" ConnectionString="<%$ ConnectionStrings:ConnectionString %>"
+        ProviderName="<%$ ConnectionStrings:ConnectionString.ProviderName %>"
+        SelectCommand="SELECT DiscussionID, Title, DateCreated FROM Discussion WHERE DiscussionID = ?">
+        <SelectParameters>
+            <asp:QueryStringParameter Name="id" QueryStringField="id" Type="Int32" />
+        </SelectParameters>
+    </asp:SqlDataSource>
+    <p>
+        Rate this discussion: <asp:Rating ID="Rating1" runat="server" MaxRating="5" />
+        <asp:Button ID="btnRate" runat="server" Text="Rate" />
+    </p>
+    <p>
+        Average rating: <asp:Label ID="lblAverageRatings" runat="server" Text="0" />
+        <asp:Image ID="imgSmileyFace" runat="server" ImageUrl="~/Images/placeholder.png" AlternateText="Smiley face" />
+        <asp:Image ID="imgAngryFace" runat="server" ImageUrl="~/Images/placeholder.png" AlternateText="Angry face" />
+    </p>
+    <asp:ListView ID="ListView1" runat="server" DataSourceID="SqlDataSource1">
+        <ItemTemplate>
+            <div class="post">
+                <p><asp:Label ID="PostBodyLabel" runat="server" Text='<%# Eval("PostBody") %>' /></p>
+                Posted by <asp:HyperLink ID="UsernameHyperLink" runat="server" NavigateUrl='<%# Eval("Username", "UserProfileView.aspx?Username={0}") %>' Text='<%# Eval("Username") %>' />
+                on <asp:Label ID="DatePostedLabel" runat="server" Text='<%# Eval("DatePosted") %>' />
+                at <asp:Label ID="TimePostedLabel" runat="server" Text='<%# Eval("TimePosted") %>' />
+            </div>
+        </ItemTemplate>
+        <EmptyDataTemplate>No posts yet.</EmptyDataTemplate>
+        <LayoutTemplate>
+            <div runat="server" id="itemPlaceholder" />
+        </LayoutTemplate>
+    </asp:ListView>
+    <asp:SqlDataSource ID="SqlDataSource1" runat="server" ConnectionString="<%$ ConnectionStrings:ConnectionString %>"
+        ProviderName="<%$ ConnectionStrings:ConnectionString.ProviderName %>"
+        SelectCommand="SELECT Posts.PostID, Posts.PostBody, Posts.DatePosted, Posts.TimePosted, Posts.DiscussionIDFK, Discussion.Title, Users.Username FROM (Posts INNER JOIN Users ON Posts.UserIDFK = Users.pId) INNER JOIN Discussion ON Posts.DiscussionIDFK = Discussion.DiscussionID WHERE Posts.DiscussionIDFK = ? ORDER BY Posts.PostID">
+        <SelectParameters>
+            <asp:QueryStringParameter Name="id" QueryStringField="id" Type="Int32" />
+        </SelectParameters>
+    </asp:SqlDataSource>
+    <h3>Add a post</h3>
+    <asp:TextBox ID="txtpost" runat="server" TextMode="MultiLine" Rows="4" Columns="60" /><br />
+    <asp:Button ID="btnpost" runat="server" Text="Post" />
+</asp:Content>

@@ -1,0 +1,11 @@
+''' <summary>
+''' Page holding ListView1 and SqlDataSource1; Load does no work.
+''' </summary>
+Public Class userPostsAdded
+	Inherits System.Web.UI.Page
+
+	Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+
+	End Sub
+
+End Class
