@@ -13,7 +13,7 @@ Public Class imageComments
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Signed-in members are sent to the member page, where they can like, comment and tag.
         If HttpContext.Current.User.Identity.IsAuthenticated = True Then
-            Response.Redirect("imageAddComments.aspx")
+            Response.Redirect("imageAddComments.aspx?id=" & Request.QueryString("id"))
             Exit Sub
         Else
 

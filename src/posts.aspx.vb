@@ -11,7 +11,7 @@ Public Class posts
 
         'if the user is lohhed in then redirect to add page 
         If HttpContext.Current.User.Identity.IsAuthenticated Then
-            Response.Redirect("postsAdd.aspx")
+            Response.Redirect("postsAdd.aspx?id=" & Request.QueryString("id"))
         Else
             'display normally
         End If

@@ -15,8 +15,11 @@ Public Class Browser
     Public Property Url As Uri
     Public Property Html As String = ""
 
-    Public Sub New()
-        _client = New HttpClient(New HttpClientHandler With {.CookieContainer = New CookieContainer(), .AllowAutoRedirect = True})
+    ''' <summary>Where the last answer redirected to, when redirects are not followed.</summary>
+    Public Property Location As Uri
+
+    Public Sub New(Optional followRedirects As Boolean = True)
+        _client = New HttpClient(New HttpClientHandler With {.CookieContainer = New CookieContainer(), .AllowAutoRedirect = followRedirects})
         _client.Timeout = TimeSpan.FromMinutes(5)
     End Sub
 
@@ -27,13 +30,15 @@ Public Class Browser
     Private Function Send(request As HttpRequestMessage) As String
         Dim response = _client.Send(request)
         Url = response.RequestMessage.RequestUri
+        Location = response.Headers.Location
         Html = response.Content.ReadAsStringAsync().Result
         Assert.False(Html.Contains("Application Exception"), Url.ToString() & ": " & Regex.Match(Html, "exceptionMessage"">([^<]*)").Groups(1).Value)
         Return Html
     End Function
 
-    ''' <summary>The form name of the control whose ID is given, as the page rendered it.</summary>
+    ''' <summary>The form name of the control whose ID is given (or a full name itself), as rendered.</summary>
     Public Function Name(id As String) As String
+        If id.Contains("$") Then Return id
         Dim m = Regex.Match(Html, "name=""([^""]*\$" & Regex.Escape(id) & ")""")
         Assert.True(m.Success, "no control " & id & " on " & Url.ToString())
         Return m.Groups(1).Value
