@@ -63,7 +63,7 @@ Public Class maintenancePostsAdd
         If HttpContext.Current.User.Identity.IsAuthenticated Then
             'Student Is logged in
         Else
-            Response.Redirect("maintenancePostsAdd.aspx") 'If student not authenticated, redirect back
+            Response.Redirect("maintenancePosts.aspx?id=" & Request.QueryString("id")) 'If student not authenticated, send them to the read-only page
         End If
 
         ' CInt rounds half to even: an average of 2.5 becomes 2 and shows the angry face, while
