@@ -89,5 +89,11 @@ Public Class DiscussionTests
         Dim alice = Register(Unique("alice"))
         alice.Get("discussionForum.aspx")
         Assert.EndsWith("/discussionAdd.aspx", alice.Url.AbsolutePath)
+
+        ' The pages that guests reach from the home page send members on with the same id.
+        alice.Get("posts.aspx?id=7")
+        Assert.Equal("/postsAdd.aspx?id=7", alice.Url.PathAndQuery)
+        guest.Get("maintenancePostsAdd.aspx?id=7")
+        Assert.Equal("/maintenancePosts.aspx?id=7", guest.Url.PathAndQuery)
     End Sub
 End Class

@@ -36,6 +36,9 @@ Public Class GalleryTests
         guest.Get("Default.aspx")
         Assert.Contains("imageComments.aspx?id=" & rear & """", guest.Html)
 
+        alice.Get("imageComments.aspx?id=" & front)
+        Assert.Equal("/imageAddComments.aspx?id=" & front, alice.Url.PathAndQuery)
+
         ' Tag "night" on the rear view, then work on the front view.
         alice.Get("imageAddComments.aspx?id=" & rear)
         alice.Click("btnaddnewtag", "txtnewtag", "night")

@@ -53,10 +53,12 @@ Public Class MaintenanceTests
     Public Sub PhotoGalleryLikesCommentsAndTags()
         Dim alice = Register(Unique("alice"))
         Dim photo = GalleryTests.Upload(alice, "maintenanceGalleryAdd.aspx", "imageMaintenanceAddComments\.aspx", "air.png", MemberTests.Png, "Air filter")
-        Dim other = GalleryTests.Upload(alice, "maintenanceGalleryAdd.aspx", "imageMaintenanceAddComments\.aspx", "pads.png", MemberTests.Png, "Brake pads")
+        Dim other = GalleryTests.Upload(alice, "maintenanceGalleryAdd.aspx", "imageMaintenanceAddComments\.aspx", "pads.jpg", MemberTests.Png, "Brake pads")
         Assert.NotEqual("", photo)
         Dim guest As New Browser()
         Assert.Contains("imageMaintenanceComments.aspx?id=" & photo & """", guest.Get("maintenanceGallery.aspx"))
+        ' A PNG named .jpg is stored under the suffix of what it is.
+        Assert.Matches("imageMaintenanceComments\.aspx\?id=" & other & """><img src=""Pictures/[^""]+\.png""", guest.Html)
 
         ' A text file: the alert, nothing added.
         Dim count = Regex.Matches(alice.Get("maintenanceGalleryAdd.aspx"), "ImageHyperLink").Count
