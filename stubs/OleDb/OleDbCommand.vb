@@ -151,7 +151,8 @@ Namespace Global.System.Data.OleDb
     End Class
 
     ''' <summary>
-    ''' The provider factory that SqlDataSource controls reach with ProviderName="System.Data.OleDb".
+    ''' The provider factory that SqlDataSource controls reach through the connection string's provider
+    ''' name (registered in Web.config as OleDbStandIn).
     ''' </summary>
     Public NotInheritable Class OleDbFactory
         Inherits DbProviderFactory
