@@ -19,7 +19,7 @@ Public Class imageAddComments
         Else
             ' Response.Redirect ends the request here, so anonymous visitors never reach the
             ' membership lookups below.
-            Response.Redirect("imageComments.aspx")
+            Response.Redirect("imageComments.aspx?id=" & Request.QueryString("id"))
         End If
 
 

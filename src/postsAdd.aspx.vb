@@ -27,7 +27,7 @@ Public Class postsAdd
         Else
             ' Redirect ends the response here, so anonymous visitors never reach the rating query
             ' below.
-            Response.Redirect("posts.aspx")
+            Response.Redirect("posts.aspx?id=" & Request.QueryString("id"))
         End If
 
 

@@ -21,7 +21,7 @@ Namespace AjaxControlToolkit
 
         Public Property CurrentRating As Integer
             Get
-                Return If(CType(ViewState("CurrentRating"), Integer?), 0)
+                Return If(CType(ViewState("CurrentRating"), Integer?), 3)
             End Get
             Set(value As Integer)
                 ViewState("CurrentRating") = value

@@ -57,6 +57,9 @@ Public Class DiscussionTests
         guest.Get("posts.aspx?id=" & id)
         Assert.Matches("(?s)36 psi front.*>" & name & "<.*41 psi rear", guest.Html)
 
+        ' Rate with nothing chosen stores the toolkit's default, 3.
+        alice.Click("btnRate")
+        Assert.Contains("lblAverageRatings"">3<", alice.Html)
         alice.Click("btnRate", "Rating1", "4")
         Assert.Contains("lblAverageRatings"">4<", alice.Html)
         Assert.Contains("Smiley face", alice.Html)
@@ -95,5 +98,9 @@ Public Class DiscussionTests
         Assert.Equal("/postsAdd.aspx?id=7", alice.Url.PathAndQuery)
         guest.Get("maintenancePostsAdd.aspx?id=7")
         Assert.Equal("/maintenancePosts.aspx?id=7", guest.Url.PathAndQuery)
+        guest.Get("postsAdd.aspx?id=7")
+        Assert.Equal("/posts.aspx?id=7", guest.Url.PathAndQuery)
+        guest.Get("imageAddComments.aspx?id=7")
+        Assert.Equal("/imageComments.aspx?id=7", guest.Url.PathAndQuery)
     End Sub
 End Class
