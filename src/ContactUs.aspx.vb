@@ -26,7 +26,7 @@ Partial Public Class ContactUs
     Protected Sub SendMail(from As String, body As String)
         ' A malformed or empty typed address makes this throw before sending, which the caller
         ' catches.
-        Dim mail As New MailMessage(txtemail.Text, "enquiries@northgate.example", "Northgate Motors Contact Us Enquiry", txtenquiry.Text)
+        Dim mail As New MailMessage(txtemail.Text, "enquiries@northgate.example", "Northgate Motors Contact Us Enquiry", body)
 
         Dim client As New SmtpClient()
         client.Host = "smtp.live.com"

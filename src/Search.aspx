@@ -13,6 +13,10 @@
     <asp:TextBox ID="txtTagNameQuery" runat="server" />
     <asp:Button ID="btnSearch1" runat="server" Text="Search" /><br />
     Or pick a tag:
+    <asp:DropDownList ID="ddlSearch2" runat="server">
+        <asp:ListItem Value="ImagesByTags.aspx?TagName=">Images</asp:ListItem>
+        <asp:ListItem Value="maintenanceImagesByTags.aspx?TagName=">Maintenance images</asp:ListItem>
+    </asp:DropDownList>
     <asp:DropDownList ID="ddlTags" runat="server" DataSourceID="SqlDataSource1" DataTextField="TagName" DataValueField="TagName" />
     <asp:Button ID="btnSearch2" runat="server" Text="Search" />
     <asp:SqlDataSource ID="SqlDataSource1" runat="server" ConnectionString="<%$ ConnectionStrings:ConnectionString %>"

@@ -13,8 +13,8 @@ Public Class Search
             MsgBox("Please enter a valid tag name and click on search")
 
         Else
-            ' The dropdown value is the URL prefix and the typed tag is appended to it unchanged.
-            Response.Redirect(ddlSearch1.SelectedValue + txtTagNameQuery.Text)
+            ' The dropdown value is the URL prefix and the typed tag is appended to it URL-encoded.
+            Response.Redirect(ddlSearch1.SelectedValue + Server.UrlEncode(txtTagNameQuery.Text))
 
         End If
 
@@ -23,9 +23,8 @@ Public Class Search
 
     Protected Sub btnSearch2_Click(sender As Object, e As EventArgs) Handles btnSearch2.Click
 
-        ' The prefix is read from ddlSearch1, so the search type chosen there also applies to this
-        ' button.
-        Response.Redirect(ddlSearch1.SelectedValue + ddlTags.SelectedValue)
+        ' The prefix is read from this button's own search type dropdown, ddlSearch2.
+        Response.Redirect(ddlSearch2.SelectedValue + Server.UrlEncode(ddlTags.SelectedValue))
 
     End Sub
 

@@ -62,15 +62,15 @@ Public Class UserProfile
             
 
             If Not IsDBNull(readerAccess.Item("FirstName")) Then
-                lblfirstname.Text = CStr(readerAccess.Item("FirstName"))
+                lblfirstname.Text = Server.HtmlEncode(CStr(readerAccess.Item("FirstName")))
             End If
 
             If Not IsDBNull(readerAccess.Item("LastName")) Then
-                lbllastname.Text = CStr(readerAccess.Item("LastName"))
+                lbllastname.Text = Server.HtmlEncode(CStr(readerAccess.Item("LastName")))
             End If
 
             If Not IsDBNull(readerAccess.Item("DOB")) Then
-                lbldob.Text = CStr(readerAccess.Item("DOB"))
+                lbldob.Text = Server.HtmlEncode(CStr(readerAccess.Item("DOB")))
             End If
 
             If Not IsDBNull(readerAccess.Item("UserImage")) Then
@@ -79,32 +79,32 @@ Public Class UserProfile
             End If
 
             If Not IsDBNull(readerAccess.Item("Address1")) Then
-                lbladdress1.Text = CStr(readerAccess.Item("Address1"))
+                lbladdress1.Text = Server.HtmlEncode(CStr(readerAccess.Item("Address1")))
             End If
 
             If Not IsDBNull(readerAccess.Item("Address2")) Then
-                lbladdress2.Text = CStr(readerAccess.Item("Address2"))
+                lbladdress2.Text = Server.HtmlEncode(CStr(readerAccess.Item("Address2")))
             End If
 
             If Not IsDBNull(readerAccess.Item("Town")) Then
-                lbltown.Text = CStr(readerAccess.Item("Town"))
+                lbltown.Text = Server.HtmlEncode(CStr(readerAccess.Item("Town")))
             End If
 
             If Not IsDBNull(readerAccess.Item("City")) Then
-                lblcity.Text = CStr(readerAccess.Item("City"))
+                lblcity.Text = Server.HtmlEncode(CStr(readerAccess.Item("City")))
             End If
 
             ' City is shown twice on the page, in lblcity and lblcity2.
             If Not IsDBNull(readerAccess.Item("City")) Then
-                lblcity2.Text = CStr(readerAccess.Item("City"))
+                lblcity2.Text = Server.HtmlEncode(CStr(readerAccess.Item("City")))
             End If
 
             If Not IsDBNull(readerAccess.Item("Postcode")) Then
-                lblpostcode.Text = CStr(readerAccess.Item("Postcode"))
+                lblpostcode.Text = Server.HtmlEncode(CStr(readerAccess.Item("Postcode")))
             End If
 
             If Not IsDBNull(readerAccess.Item("TelNo")) Then
-                lbltelno.Text = CStr(readerAccess.Item("TelNo"))
+                lbltelno.Text = Server.HtmlEncode(CStr(readerAccess.Item("TelNo")))
             End If
 
             If Not IsDBNull(readerAccess.Item("AboutMe")) Then
@@ -116,29 +116,30 @@ Public Class UserProfile
             End If
 
             If Not IsDBNull(readerAccess.Item("FavouriteColour")) Then
-                lblfavouritecolour.Text = CStr(readerAccess.Item("FavouriteColour"))
+                lblfavouritecolour.Text = Server.HtmlEncode(CStr(readerAccess.Item("FavouriteColour")))
             End If
 
             If Not IsDBNull(readerAccess.Item("MaxSpeedDriven")) Then
-                lblmaxspeeddriven.Text = CStr(readerAccess.Item("MaxSpeedDriven"))
+                lblmaxspeeddriven.Text = Server.HtmlEncode(CStr(readerAccess.Item("MaxSpeedDriven")))
             End If
 
             If Not IsDBNull(readerAccess.Item("PreferedFuel")) Then
-                lblpreferedfuel.Text = CStr(readerAccess.Item("PreferedFuel"))
+                lblpreferedfuel.Text = Server.HtmlEncode(CStr(readerAccess.Item("PreferedFuel")))
             End If
 
             If Not IsDBNull(readerAccess.Item("PreferedLitre")) Then
-                lblpreferedlitre.Text = CStr(readerAccess.Item("PreferedLitre"))
+                lblpreferedlitre.Text = Server.HtmlEncode(CStr(readerAccess.Item("PreferedLitre")))
             End If
 
             If Not IsDBNull(readerAccess.Item("Gender")) Then
-                lblgender.Text = CStr(readerAccess.Item("Gender"))
+                lblgender.Text = Server.HtmlEncode(CStr(readerAccess.Item("Gender")))
             End If
 
             If Not IsDBNull(readerAccess.Item("RegistrationDate")) Then
-                lblregistrationdate.Text = CStr(readerAccess.Item("RegistrationDate"))
+                lblregistrationdate.Text = Server.HtmlEncode(CStr(readerAccess.Item("RegistrationDate")))
             End If
             readerAccess.Close()
+            conAccess.Close()
 
 
             'Discussions Count
@@ -150,11 +151,13 @@ Public Class UserProfile
             Dim readerAccess2 As OleDbDataReader
             readerAccess2 = comAccess2.ExecuteReader
 
-            ' Only the first row whose UserName matches is read for the count.
-            readerAccess2.Read()
-            If Not IsDBNull(readerAccess2.Item("CountOfDiscussionID")) Then
+            ' Only the first row whose UserName matches is read for the count; with no row the
+            ' label keeps its markup text.
+            If readerAccess2.Read() AndAlso Not IsDBNull(readerAccess2.Item("CountOfDiscussionID")) Then
                 lbldiscussionsadded.Text = CStr(readerAccess2.Item("CountOfDiscussionID"))
             End If
+            readerAccess2.Close()
+            conAccess2.Close()
             'Count Posts Done
             Dim strSQLZ As String = "SELECT * FROM PostsQueryCount WHERE UserName=@f100"
             Dim conAccess4 As New OleDb.OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
@@ -165,11 +168,11 @@ Public Class UserProfile
             readerAccess4 = comAccess4.ExecuteReader
 
             
-            readerAccess4.Read()
-
-            If Not IsDBNull(readerAccess4.Item("CountOfPostID")) Then
+            If readerAccess4.Read() AndAlso Not IsDBNull(readerAccess4.Item("CountOfPostID")) Then
                 lblpostsAdded.Text = CStr(readerAccess4.Item("CountOfPostID"))
             End If
+            readerAccess4.Close()
+            conAccess4.Close()
 
         End If
         
@@ -184,14 +187,14 @@ Public Class UserProfile
     Protected Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         ' UserID carries the user name, not a numeric id, and the post and discussion buttons pass
         ' it the same way.
-        Response.Redirect("galleryAlbums.aspx?UserID=" + User.Identity.Name)
+        Response.Redirect("galleryAlbums.aspx?UserID=" + Server.UrlEncode(User.Identity.Name))
     End Sub
 
     Protected Sub btnuserPostsAdded_Click(sender As Object, e As EventArgs) Handles btnuserPostsAdded.Click
-        Response.Redirect("userPostsAdded.aspx?UserID=" + User.Identity.Name)
+        Response.Redirect("userPostsAdded.aspx?UserID=" + Server.UrlEncode(User.Identity.Name))
     End Sub
 
     Protected Sub btnuserDiscussionsAdded_Click(sender As Object, e As EventArgs) Handles btnuserDiscussionsAdded.Click
-        Response.Redirect("userDiscussionsAdded.aspx?UserID=" + User.Identity.Name)
+        Response.Redirect("userDiscussionsAdded.aspx?UserID=" + Server.UrlEncode(User.Identity.Name))
     End Sub
 End Class

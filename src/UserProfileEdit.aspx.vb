@@ -72,6 +72,8 @@ Public Class UserProfileEdit
             If Not IsDBNull(dataReader("UserImage")) Then
                 UserProfilePictureEdit.ImageUrl = CStr(dataReader("UserImage"))
             End If
+            dataReader.Close()
+            dbconnection.Close()
 
         End If
 

@@ -16,43 +16,48 @@ Public Class UserProfileView
 
         com.Parameters.AddWithValue("@f1", Request.QueryString("Username"))
         Dim dr As OleDbDataReader = com.ExecuteReader()
-        ' Only the first matching row is read, so one profile per username is assumed.
-        dr.Read()
+        ' Only the first matching row is read, so one profile per username is assumed. With no
+        ' matching row the labels stay empty.
+        If Not dr.Read() Then
+            dr.Close()
+            conn.Close()
+            Exit Sub
+        End If
         ' A NULL column is skipped, so that control keeps whatever text its markup gives it.
         If Not IsDBNull(dr("FirstName")) Then
-            lblfirstname.Text = CType(dr("FirstName"), String)
+            lblfirstname.Text = Server.HtmlEncode(CType(dr("FirstName"), String))
         End If
         If Not IsDBNull(dr("LastName")) Then
-            lbllastname.Text = CType(dr("LastName"), String)
+            lbllastname.Text = Server.HtmlEncode(CType(dr("LastName"), String))
         End If
         If Not IsDBNull(dr("DOB")) Then
-            lbldob.Text = CType(dr("DOB"), String)
+            lbldob.Text = Server.HtmlEncode(CType(dr("DOB"), String))
         End If
         If Not IsDBNull(dr("UserImage")) Then
             ' The stored value is used as-is for the image URL.
             imgprofilepicture.ImageUrl = CType(dr("UserImage"), String)
         End If
         If Not IsDBNull(dr("Address1")) Then
-            lbladdress1.Text = CType(dr("Address1"), String)
+            lbladdress1.Text = Server.HtmlEncode(CType(dr("Address1"), String))
         End If
         If Not IsDBNull(dr("Address2")) Then
-            lbladdress2.Text = CType(dr("Address2"), String)
+            lbladdress2.Text = Server.HtmlEncode(CType(dr("Address2"), String))
         End If
         If Not IsDBNull(dr("Town")) Then
-            lbltown.Text = CType(dr("Town"), String)
+            lbltown.Text = Server.HtmlEncode(CType(dr("Town"), String))
         End If
         If Not IsDBNull(dr("City")) Then
-            lblcity.Text = CType(dr("City"), String)
+            lblcity.Text = Server.HtmlEncode(CType(dr("City"), String))
         End If
         ' City fills a second label as well, so any change to how City is shown must cover both.
         If Not IsDBNull(dr("City")) Then
-            lblcity2.Text = CType(dr("City"), String)
+            lblcity2.Text = Server.HtmlEncode(CType(dr("City"), String))
         End If
         If Not IsDBNull(dr("Postcode")) Then
-            lblpostcode.Text = CType(dr("Postcode"), String)
+            lblpostcode.Text = Server.HtmlEncode(CType(dr("Postcode"), String))
         End If
         If Not IsDBNull(dr("TelNo")) Then
-            lbltelno.Text = CType(dr("TelNo"), String)
+            lbltelno.Text = Server.HtmlEncode(CType(dr("TelNo"), String))
         End If
         If Not IsDBNull(dr("AboutMe")) Then
             txtaboutme.Text = CType(dr("AboutMe"), String)
@@ -61,22 +66,22 @@ Public Class UserProfileView
             txtexperience.Text = CType(dr("X6CarsDriven"), String)
         End If
         If Not IsDBNull(dr("FavouriteColour")) Then
-            lblfavouritecolour.Text = CType(dr("FavouriteColour"), String)
+            lblfavouritecolour.Text = Server.HtmlEncode(CType(dr("FavouriteColour"), String))
         End If
         If Not IsDBNull(dr("MaxSpeedDriven")) Then
-            lblmaxspeeddriven.Text = CType(dr("MaxSpeedDriven"), String)
+            lblmaxspeeddriven.Text = Server.HtmlEncode(CType(dr("MaxSpeedDriven"), String))
         End If
         If Not IsDBNull(dr("PreferedFuel")) Then
-            lblpreferedfuel.Text = CType(dr("PreferedFuel"), String)
+            lblpreferedfuel.Text = Server.HtmlEncode(CType(dr("PreferedFuel"), String))
         End If
         If Not IsDBNull(dr("PreferedLitre")) Then
-            lblpreferedlitre.Text = CType(dr("PreferedLitre"), String)
+            lblpreferedlitre.Text = Server.HtmlEncode(CType(dr("PreferedLitre"), String))
         End If
         If Not IsDBNull(dr("Gender")) Then
-            lblgender.Text = CType(dr("Gender"), String)
+            lblgender.Text = Server.HtmlEncode(CType(dr("Gender"), String))
         End If
         If Not IsDBNull(dr("RegistrationDate")) Then
-            lblregistrationdate.Text = CType(dr("RegistrationDate"), String)
+            lblregistrationdate.Text = Server.HtmlEncode(CType(dr("RegistrationDate"), String))
         End If
         dr.Close()
         conn.Close()

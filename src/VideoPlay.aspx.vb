@@ -39,9 +39,8 @@ Public Class VideoPlay
         ' order matters.
         com2.Parameters.AddWithValue("@f20", Request.Params("id"))
         Dim dr2 As OleDbDataReader = com2.ExecuteReader()
-        dr2.Read()
-        ' A NULL count leaves the label with its markup text.
-        If Not IsDBNull(dr2("CountOfID")) Then
+        ' No row or a NULL count leaves the label with its markup text.
+        If dr2.Read() AndAlso Not IsDBNull(dr2("CountOfID")) Then
             lblTotalViews.Text = CType(dr2("CountOfID"), String)
         End If
         dr2.Close()
@@ -55,8 +54,7 @@ Public Class VideoPlay
         Dim com3 As New OleDbCommand(strSelectLikes, conn3)
         com3.Parameters.AddWithValue("@f20", Request.Params("id"))
         Dim dr3 As OleDbDataReader = com3.ExecuteReader()
-        dr3.Read()
-        If Not IsDBNull(dr3("CountOfID")) Then
+        If dr3.Read() AndAlso Not IsDBNull(dr3("CountOfID")) Then
             lblTotalCounts.Text = CType(dr3("CountOfID"), String)
         End If
         dr3.Close()

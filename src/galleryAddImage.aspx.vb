@@ -21,6 +21,9 @@ Public Class galleryAddImage
         Dim newFileName As String = Guid.NewGuid.ToString & getSuffix(fupimage.FileName)
         If fupimage.HasFile = True AndAlso IsImageSuffix(getSuffix(fupimage.FileName).ToString()) Then
             fupimage.SaveAs(Server.MapPath("Pictures") & "/" & newFileName)
+        Else
+            ClientScript.RegisterStartupScript(Me.GetType(), "noimage", "alert('Sorry, you have not attached an image or / and a simple description');", True)
+            Exit Sub
         End If
         'SQL query
         Dim strSQL As String = "INSERT INTO Images (ImageLink,ImageDescription,DateUploaded,TimeUploaded,UserIDFK) VALUES (@f1,@f2,@f3,@f4,@f5)"

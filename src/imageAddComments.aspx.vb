@@ -70,8 +70,8 @@ Public Class imageAddComments
 
         Dim sql As String
 
-        ' The like total comes from the first row's CountOfID; when it is null the label keeps its
-        ' markup text.
+        ' The like total comes from the first row's CountOfID; when there is no row or it is null
+        ' the label keeps its markup text.
         sql = "SELECT * FROM Image_Likes_Query WHERE ImageID=@f20"
         connection = New OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
         connection.Open()
@@ -81,10 +81,11 @@ Public Class imageAddComments
         command.Parameters.AddWithValue("@f20", Request.Params("id"))
 
         reader3 = command.ExecuteReader()
-        reader3.Read()
-        If IsDBNull(reader3("CountOfID")) = False Then
+        If reader3.Read() AndAlso IsDBNull(reader3("CountOfID")) = False Then
             lblTotalCounts.Text = CStr(reader3("CountOfID"))
         End If
+        reader3.Close()
+        connection.Close()
     End Sub
 
 
@@ -154,6 +155,7 @@ Public Class imageAddComments
 
             End If
         Next
+        connection3.Close()
 
         Response.Redirect("imageAddComments.aspx?id=" & Request.QueryString("id"))
 
@@ -208,6 +210,8 @@ Public Class imageAddComments
         command3.Parameters.AddWithValue("@f2", Result)
 
         command3.ExecuteNonQuery()
+        reader2.Close()
+        connection4.Close()
         Response.Redirect("imageAddComments.aspx?id=" & Request.QueryString("id"))
 
     End Sub

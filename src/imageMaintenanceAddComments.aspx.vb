@@ -51,12 +51,13 @@ Public Class imageMaintenanceAddComments
 
         Dim reader2 As OleDbDataReader = cmd2.ExecuteReader()
 
-        reader2.Read()
-
-        ' Only the first row is read. A null count leaves the label's markup text in place.
-        If Not IsDBNull(reader2("CountOfID")) Then
+        ' Only the first row is read. No row or a null count leaves the label's markup text in
+        ' place.
+        If reader2.Read() AndAlso Not IsDBNull(reader2("CountOfID")) Then
             lblTotalCounts.Text = reader2("CountOfID")
         End If
+        reader2.Close()
+        con2.Close()
 
     End Sub
 
@@ -104,6 +105,7 @@ Public Class imageMaintenanceAddComments
                 cmd.ExecuteNonQuery()
             End If
         Next
+        con.Close()
 
     End Sub
 
@@ -128,6 +130,8 @@ Public Class imageMaintenanceAddComments
         cmd2.Parameters.AddWithValue("@f1", Request.QueryString("id"))
         cmd2.Parameters.AddWithValue("@f2", tagName)
         cmd2.ExecuteNonQuery()
+        result.Close()
+        con.Close()
 
         Response.Redirect("imageMaintenanceAddComments.aspx?id=" + Request.QueryString("id"))
 

@@ -59,6 +59,8 @@ Public Class maintenancePostsAdd
         Catch ex As Exception
             lblAverageRatings.Text = 0
         End Try
+        reader.Close()
+        connection.Close()
 
         If HttpContext.Current.User.Identity.IsAuthenticated Then
             'Student Is logged in

@@ -39,13 +39,13 @@ Public Class VideosPlayComments
 
         Dim dr4 As OleDbDataReader = cmd4.ExecuteReader
 
-        ' Precondition: VideoView returns a row for this id. When CountOfID is null, the label
-        ' keeps its markup text.
-        dr4.Read()
-
-        If IsDBNull(dr4.Item("CountOfID")) = False Then
+        ' When VideoView has no row for this id, or CountOfID is null, the label keeps its markup
+        ' text.
+        If dr4.Read() AndAlso IsDBNull(dr4.Item("CountOfID")) = False Then
             lblTotalViews.Text = dr4.Item("CountOfID")
         End If
+        dr4.Close()
+        conn4.Close()
 
         'Now we need to add logic to check if the user has already liked the current video or not (if then show the like button instead of the image button
         imgLike.Visible = False
@@ -79,12 +79,12 @@ Public Class VideosPlayComments
 
         Dim dr2 As OleDbDataReader = cmd2.ExecuteReader
 
-        ' Same precondition as the views count: VideoLikesQuery must return a row for this id.
-        dr2.Read()
-
-        If IsDBNull(dr2.Item("CountOfID")) = False Then
+        ' As with the views count, no row for this id leaves the label's markup text.
+        If dr2.Read() AndAlso IsDBNull(dr2.Item("CountOfID")) = False Then
             lblTotalCounts.Text = dr2.Item("CountOfID")
         End If
+        dr2.Close()
+        conn2.Close()
 
     End Sub
 

@@ -20,7 +20,7 @@ Public Class ContactTests
         Assert.Contains("X-Envelope-From: bob@example.org", message)
         Assert.Contains("X-Envelope-To: enquiries@northgate.example", message)
         Assert.Contains("Subject: Northgate Motors Contact Us Enquiry", message)
-        Assert.Contains(vbCrLf & vbCrLf & "When is the next meet?", message)
+        Assert.Contains(vbCrLf & vbCrLf & "Email Address: bob@example.org" & vbCrLf & "Enquiry: When is the next meet?", message)
 
         b.Click("btnsubmitEnquiry", "txtemail", "not an address", "txtenquiry", "Hello")
         Assert.Contains(">Sorry there was an error, please check and try again.<", b.Html)

@@ -25,6 +25,9 @@ Public Class GalleryTests
         Dim rear = Upload(alice, "galleryAddImage.aspx", "imageAddComments\.aspx", "rear.jpg", Jpeg, "Rear view")
         Assert.NotEqual("", front)
         Assert.NotEqual("", rear)
+        ' A file that is no picture: the alert, nothing added.
+        Assert.Equal("", Upload(alice, "galleryAddImage.aspx", "imageAddComments\.aspx", "notes.txt", New Byte() {65, 66}, "Notes"))
+        Assert.Contains("alert('Sorry, you have not attached an image", alice.Html)
         Dim guest As New Browser()
         For Each page In {"gallery.aspx", "galleryAlbums.aspx?UserID=" & name}
             guest.Get(page)
@@ -69,7 +72,8 @@ Public Class GalleryTests
         Assert.Contains("imageComments.aspx?id=" & front & """", guest.Html)
         Assert.DoesNotContain("imageComments.aspx?id=" & rear & """", guest.Html)
         guest.Get("Search.aspx")
-        guest.Click("btnSearch2", "ddlSearch1", "ImagesByTags.aspx?TagName=", "ddlTags", "night")
+        guest.Click("btnSearch2", "ddlSearch1", "maintenanceImagesByTags.aspx?TagName=", "ddlSearch2", "ImagesByTags.aspx?TagName=", "ddlTags", "night")
+        Assert.EndsWith("/ImagesByTags.aspx", guest.Url.AbsolutePath)
         Assert.Contains("TagName=night", guest.Url.Query)
         Assert.Contains("imageComments.aspx?id=" & rear & """", guest.Html)
         guest.Get("Search.aspx")

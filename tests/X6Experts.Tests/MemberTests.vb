@@ -44,16 +44,20 @@ Public Class MemberTests
 
         ' A file that is no picture: the other fields save, the picture stays.
         b.Click("Button1")
-        b.Click("btnsubmit", "txtfirstname", "Alicia", "txtcity", "York", "fupprofilepicture", "notes.txt", New Byte() {65, 66})
+        b.Click("btnsubmit", "txtfirstname", "Alicia", "txtcity", "York", "txtfavcarcolour", "Black & White", "fupprofilepicture", "notes.txt", New Byte() {65, 66})
         Assert.Contains(">Alicia<", b.Html)
         Assert.Contains(">York<", b.Html)
         Assert.Contains(picture, b.Html)
+        Assert.Contains(">Black &amp; White<", b.Html)
 
-        ' Anyone sees a member's profile.
+        ' Anyone sees a member's profile, shown as text; a name with no profile shows an empty one.
         Dim guest As New Browser()
         guest.Get("UserProfileView.aspx?Username=" & name)
         Assert.Contains(">Alicia<", guest.Html)
         Assert.Contains(">York<", guest.Html)
+        Assert.Contains(">Black &amp; White<", guest.Html)
+        guest.Get("UserProfileView.aspx?Username=" & Unique("nobody"))
+        Assert.Contains("<h2>Member Profile</h2>", guest.Html)
     End Sub
 
     <Fact>
