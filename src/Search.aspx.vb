@@ -32,7 +32,7 @@ Public Class Search
 
     End Sub
 
-    Protected Sub Button1_Click(sender As Object, e As EventArgs) Handles btnFindPostcode.Click
+    Protected Sub btnFindPostcode_Click(sender As Object, e As EventArgs) Handles btnFindPostcode.Click
 
 
         ' The postcode is appended as typed to the lookup's query string.

@@ -159,10 +159,10 @@ Public Class UserProfile
             readerAccess2.Close()
             conAccess2.Close()
             'Count Posts Done
-            Dim strSQLZ As String = "SELECT * FROM PostsQueryCount WHERE UserName=@f100"
+            Dim strSQL4 As String = "SELECT * FROM PostsQueryCount WHERE UserName=@f100"
             Dim conAccess4 As New OleDb.OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
             conAccess4.Open()
-            Dim comAccess4 As New OleDb.OleDbCommand(strSQLZ, conAccess4)
+            Dim comAccess4 As New OleDb.OleDbCommand(strSQL4, conAccess4)
             comAccess4.Parameters.AddWithValue("@f100", User.Identity.Name)
             Dim readerAccess4 As OleDbDataReader
             readerAccess4 = comAccess4.ExecuteReader

@@ -79,7 +79,7 @@ Public Class UserProfileEdit
 
     End Sub
 
-    Protected Sub Button1_Click(sender As Object, e As EventArgs) Handles btnsubmit.Click
+    Protected Sub btnsubmit_Click(sender As Object, e As EventArgs) Handles btnsubmit.Click
 
         Dim fn As String = ""
         Dim hasimage As Boolean = fupprofilepicture.HasFile AndAlso isimagesuffix(CStr(getsuffix(fupprofilepicture.FileName)))

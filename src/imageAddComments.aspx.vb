@@ -27,7 +27,7 @@ Public Class imageAddComments
         imgLike.Visible = False
 
         Dim command4 As OleDbCommand
-        Dim connecta As OleDbConnection
+        Dim connection4 As OleDbConnection
         Dim reader4 As OleDbDataReader
 
         Dim sql4 As String
@@ -36,14 +36,14 @@ Public Class imageAddComments
         ' OleDb binds parameters by position, not by name, so the AddWithValue calls must follow
         ' the order of the placeholders.
         sql4 = "SELECT * FROM Image_Likes WHERE UserID = @f1 AND ImageIDFK = @f2"
-        connecta = New OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
+        connection4 = New OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
 
-        command4 = New OleDbCommand(sql4, connecta)
+        command4 = New OleDbCommand(sql4, connection4)
 
         command4.Parameters.AddWithValue("@f1", Membership.GetUser(User.Identity.Name).ProviderUserKey)
         command4.Parameters.AddWithValue("@f2", Request.Params("id"))
 
-        connecta.Open()
+        connection4.Open()
         reader4 = command4.ExecuteReader()
 
         ' A row for this member and image means it is already liked, so the liked image replaces
@@ -59,8 +59,8 @@ Public Class imageAddComments
         End If
 
         command4.Dispose()
-        connecta.Close()
-        connecta.Dispose()
+        connection4.Close()
+        connection4.Dispose()
 
 
         'Counts likes

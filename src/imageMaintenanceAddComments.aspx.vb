@@ -123,12 +123,12 @@ Public Class imageMaintenanceAddComments
         Dim result As OleDbDataReader = findTag.ExecuteReader
         result.Read()
 
-        Dim tagName As Object = result(0)
+        Dim tagID As Object = result(0)
 
         Dim sql2 As String = "INSERT INTO Maintenance_Image_Tags (MaintenanceImageIDFK,TagIDFK) VALUES (@f1,@f2)"
         Dim cmd2 As New OleDbCommand(sql2, con)
         cmd2.Parameters.AddWithValue("@f1", Request.QueryString("id"))
-        cmd2.Parameters.AddWithValue("@f2", tagName)
+        cmd2.Parameters.AddWithValue("@f2", tagID)
         cmd2.ExecuteNonQuery()
         result.Close()
         con.Close()

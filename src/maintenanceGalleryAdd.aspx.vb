@@ -23,7 +23,7 @@ Public Class maintenanceGalleryAdd
     End Sub
 
     Protected Sub btnsubmit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnsubmit.Click
-        Dim filn As String
+        Dim fileName As String
         Dim suffix As String = Nothing
         If fupimage.HasFile Then
             suffix = imageSuffix(fupimage)
@@ -35,30 +35,30 @@ Public Class maintenanceGalleryAdd
             imageID = Guid.NewGuid
             ' A new GUID names each file, so two uploads with the same name never overwrite each
             ' other.
-            filn = CStr(imageID.ToString() & suffix)
+            fileName = CStr(imageID.ToString() & suffix)
             If fupimage.HasFile Then
-                fupimage.SaveAs(Server.MapPath("Pictures") & "/" & filn)
+                fupimage.SaveAs(Server.MapPath("Pictures") & "/" & fileName)
             End If
-            Dim routine As String
-            Dim conection As OleDbConnection
-            routine = "INSERT INTO Maintenance_Images (ImageLink,ImageDescription,DateUploaded,TimeUploaded,UserIDFK) VALUES (@f1,@f2,@f3,@f4,@f5)"
-            conection = New System.Data.OleDb.OleDbConnection(System.Configuration.ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
-            conection.Open()
-            Dim connectionorder As OleDbCommand
-            connectionorder = New OleDbCommand(routine, conection)
+            Dim sql As String
+            Dim connection As OleDbConnection
+            sql = "INSERT INTO Maintenance_Images (ImageLink,ImageDescription,DateUploaded,TimeUploaded,UserIDFK) VALUES (@f1,@f2,@f3,@f4,@f5)"
+            connection = New System.Data.OleDb.OleDbConnection(System.Configuration.ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
+            connection.Open()
+            Dim command As OleDbCommand
+            command = New OleDbCommand(sql, connection)
             ' Parameters are positional under OleDb, so keep this order in step with the VALUES
             ' list.
-            connectionorder.Parameters.AddWithValue("@f1", CStr("Pictures/" & filn))
-            connectionorder.Parameters.AddWithValue("@f2", txtimagedescription.Text)
-            connectionorder.Parameters.AddWithValue("@f3", Now.Date.ToString("dd/MM/yyyy"))
+            command.Parameters.AddWithValue("@f1", CStr("Pictures/" & fileName))
+            command.Parameters.AddWithValue("@f2", txtimagedescription.Text)
+            command.Parameters.AddWithValue("@f3", Now.Date.ToString("dd/MM/yyyy"))
             ' "t" is the current culture's short time pattern, for example "14:05" or "2:05 PM".
-            connectionorder.Parameters.AddWithValue("@f4", Date.Now.ToString("t"))
-            connectionorder.Parameters.AddWithValue("@f5", Membership.GetUser(User.Identity.Name).ProviderUserKey)
+            command.Parameters.AddWithValue("@f4", Date.Now.ToString("t"))
+            command.Parameters.AddWithValue("@f5", Membership.GetUser(User.Identity.Name).ProviderUserKey)
 
-            connectionorder.ExecuteNonQuery()
-            conection.Close()
-            connectionorder.Dispose()
-            conection.Dispose()
+            command.ExecuteNonQuery()
+            connection.Close()
+            command.Dispose()
+            connection.Dispose()
             Response.Redirect("maintenanceGalleryAdd.aspx")
         Else
             ClientScript.RegisterStartupScript(Me.GetType(), "noimage", "alert('Sorry, you have not attached an image or / and a simple description');", True)
@@ -69,10 +69,10 @@ Public Class maintenanceGalleryAdd
     ''' name with no dot gives "." followed by the whole name.
     ''' </summary>
     Public Function getSuffix(ByVal fn As String)
-        Dim fns() As String = fn.Split(".")
-        Dim fso As Integer = fns.Length - 1
-        Dim s As String = fns(fso)
-        Return "." & s
+        Dim parts() As String = fn.Split(".")
+        Dim lastIndex As Integer = parts.Length - 1
+        Dim ext As String = parts(lastIndex)
+        Return "." & ext
     End Function
     ''' <summary>
     ''' Returns the client's extension if the decoder lists it, compared without case. Otherwise it

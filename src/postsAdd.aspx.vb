@@ -89,30 +89,30 @@ Public Class postsAdd
 
 
             Dim strSQL As String
-            Dim conAddImage As OleDbConnection
-            Dim cmdAddImage As OleDbCommand
+            Dim conAddPost As OleDbConnection
+            Dim cmdAddPost As OleDbCommand
 
             'if the user is loged in :
             strSQL = "INSERT INTO Posts (PostBody,DatePosted,TimePosted,UserIDFK,DiscussionIDFK) VALUES (@f1,@f2,@f3,@f4,@f5)"
 
-            conAddImage = New OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
+            conAddPost = New OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
 
-            cmdAddImage = New OleDbCommand(strSQL, conAddImage)
-            cmdAddImage.Parameters.AddWithValue("@f1", txtpost.Text)
+            cmdAddPost = New OleDbCommand(strSQL, conAddPost)
+            cmdAddPost.Parameters.AddWithValue("@f1", txtpost.Text)
             ' Date and time are stored as separate strings; "t" is the current culture's short
             ' time pattern.
-            cmdAddImage.Parameters.AddWithValue("@f2", Now.Date.ToString("dd/MM/yyyy"))
-            cmdAddImage.Parameters.AddWithValue("@f3", DateTime.Now.ToString("t"))
+            cmdAddPost.Parameters.AddWithValue("@f2", Now.Date.ToString("dd/MM/yyyy"))
+            cmdAddPost.Parameters.AddWithValue("@f3", DateTime.Now.ToString("t"))
             ' The membership key of the signed-in member links the post to its author.
-            cmdAddImage.Parameters.AddWithValue("@f4", Membership.GetUser(User.Identity.Name).ProviderUserKey)
-            cmdAddImage.Parameters.AddWithValue("@f5", Request.QueryString("id"))
-            conAddImage.Open()
-            cmdAddImage.ExecuteNonQuery()
+            cmdAddPost.Parameters.AddWithValue("@f4", Membership.GetUser(User.Identity.Name).ProviderUserKey)
+            cmdAddPost.Parameters.AddWithValue("@f5", Request.QueryString("id"))
+            conAddPost.Open()
+            cmdAddPost.ExecuteNonQuery()
 
-            conAddImage.Close()
+            conAddPost.Close()
 
-            cmdAddImage.Dispose()
-            conAddImage.Dispose()
+            cmdAddPost.Dispose()
+            conAddPost.Dispose()
 
             'redirect
             Response.Redirect("postsAdd.aspx?id=" & Request.QueryString("id"))

@@ -49,9 +49,9 @@ Public Class VideosPlayComments
 
         'Now we need to add logic to check if the user has already liked the current video or not (if then show the like button instead of the image button
         imgLike.Visible = False
-        Dim addlikeQuery2 As String = "SELECT * FROM Video_Likes WHERE UserID = @f1 AND VideoID = @f2"
+        Dim likeCheckQuery As String = "SELECT * FROM Video_Likes WHERE UserID = @f1 AND VideoID = @f2"
         Dim conn5 As New OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
-        Dim cmd5 As New OleDbCommand(addlikeQuery2, conn5)
+        Dim cmd5 As New OleDbCommand(likeCheckQuery, conn5)
         ' Parameters are positional: UserID first, then VideoID, matching the WHERE clause.
         cmd5.Parameters.AddWithValue("@f1", Membership.GetUser(User.Identity.Name).ProviderUserKey)
         cmd5.Parameters.AddWithValue("@f2", Request.Params("id"))
