@@ -86,8 +86,7 @@ Public Class UserProfileEdit
         If hasimage Then
             ' A fresh GUID names the stored file, so uploads never overwrite each other and the
             ' member's own file name never reaches the path.
-            Dim myguid As Guid = Guid.NewGuid
-            fn = CStr(myguid.ToString & getsuffix(fupprofilepicture.FileName))
+            fn = CStr(Guid.NewGuid.ToString & getsuffix(fupprofilepicture.FileName))
             If fupprofilepicture.HasFile Then
                 fupprofilepicture.SaveAs(Server.MapPath("UserProfileImages") & "/" & fn)
             End If

@@ -58,9 +58,7 @@ Public Class galleryAddImage
     ''' ".JPG".
     ''' </summary>
     Public Function getSuffix(ByVal fn As String)
-        Dim txt As String
-        txt = fn
-        Dim parts() As String = txt.Split(New [Char]() {"."c})
+        Dim parts() As String = fn.Split(New [Char]() {"."c})
         Dim ext As String = parts(parts.Length - 1)
         Return "." & ext
 

@@ -17,7 +17,7 @@ Public Class imageMaintenanceAddComments
 
         ' ///////////////////////////////////// check if logged in user has already liked the maintenance image /////////////////////////////////////////////
         Dim likeCheck As String = "SELECT * FROM Image_Likes_Maintenance WHERE UserID = @f1 AND Image_Likes_Maintenance = @f2"
-        Dim likeCheckConnection As New OleDbConnection(ConfigurationManager.ConnectionStrings(("ConnectionString")).ConnectionString)
+        Dim likeCheckConnection As New OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
         Dim likeCheckCommand As New OleDbCommand(likeCheck, likeCheckConnection)
 
         ' OLE DB binds parameters by position, not by name, so the values must be added in the
@@ -44,7 +44,7 @@ Public Class imageMaintenanceAddComments
 
         ' ////////////////////////////////////// show the total number of likes for a particular maintenance image ////////////////////////////////////////////
         Dim sql2 As String = "SELECT * FROM ImageLikeMaintenance WHERE MaintenanceImageID=@f20"
-        Dim con2 As New OleDbConnection(ConfigurationManager.ConnectionStrings(("ConnectionString")).ConnectionString)
+        Dim con2 As New OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
         con2.Open()
         Dim cmd2 As New OleDbCommand(sql2, con2)
         cmd2.Parameters.AddWithValue("@f20", Request.Params("id"))
@@ -68,7 +68,7 @@ Public Class imageMaintenanceAddComments
             ClientScript.RegisterStartupScript(Me.GetType(), "noComment", "alert('You have not entered a comment, please check and try again.');", True)
         Else
             Dim sql As String = "INSERT INTO Maintenance_Image_Comments (CommentBody,DateUploaded,TimeUploaded,UserID,ImageID) VALUES (@f1,@f2,@f3,@f4,@f5)"
-            Dim con As New OleDbConnection(ConfigurationManager.ConnectionStrings(("ConnectionString")).ConnectionString)
+            Dim con As New OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
             Dim cmd As New OleDbCommand(sql, con)
 
             cmd.Parameters.AddWithValue("@f1", txtimagecomment.Text)
@@ -92,7 +92,7 @@ Public Class imageMaintenanceAddComments
 
     Protected Sub btntagimage_Click(sender As Object, e As EventArgs) Handles btntagimage.Click
         Dim sql As String = "INSERT INTO Maintenance_Image_Tags (MaintenanceImageIDFK,TagIDFK) VALUES (@f1,@f2)"
-        Dim con As New OleDbConnection(ConfigurationManager.ConnectionStrings(("ConnectionString")).ConnectionString)
+        Dim con As New OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
 
         con.Open()
 
@@ -111,7 +111,7 @@ Public Class imageMaintenanceAddComments
 
     Protected Sub btnaddnewtag_Click(sender As Object, e As EventArgs) Handles btnaddnewtag.Click
         Dim sql As String = "INSERT INTO Tags (TagName,UserIDFK) VALUES (@f1,@f2)"
-        Dim con As New OleDbConnection(ConfigurationManager.ConnectionStrings(("ConnectionString")).ConnectionString)
+        Dim con As New OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
         con.Open()
         Dim cmd As New OleDbCommand(sql, con)
         cmd.Parameters.AddWithValue("@f1", txtnewtag.Text)
@@ -144,7 +144,7 @@ Public Class imageMaintenanceAddComments
         imgLike.Visible = True
         btnLike.Visible = False
         Dim sql As String = "INSERT INTO Image_Likes_Maintenance (Image_Likes_Maintenance,UserID) VALUES (@f1,@f2)"
-        Dim con As New OleDbConnection(ConfigurationManager.ConnectionStrings(("ConnectionString")).ConnectionString)
+        Dim con As New OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
         Dim cmd As New OleDbCommand(sql, con)
         ' The photo id goes into the Image_Likes_Maintenance column, the same column Page_Load
         ' checks.

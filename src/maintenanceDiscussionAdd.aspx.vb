@@ -30,10 +30,10 @@ Public Class maintenanceDiscussionAdd
         cmd = New OleDbCommand(sql, conn)
         ' OleDb binds parameters by position, not by name, so the order of these calls must match
         ' the VALUES list.
-        cmd.Parameters.AddWithValue("@f1", CStr(txtMaintenanceDescription.Text))
+        cmd.Parameters.AddWithValue("@f1", txtMaintenanceDescription.Text)
         ' The date is stored as text with the day first, then the month, then a four-digit year.
         cmd.Parameters.AddWithValue("@f2", Microsoft.VisualBasic.Now.Date.ToString("dd/MM/yyyy"))
-        cmd.Parameters.AddWithValue("@f3", CStr(txtrelatedwebsite.Text))
+        cmd.Parameters.AddWithValue("@f3", txtrelatedwebsite.Text)
         cmd.Parameters.AddWithValue("@f4", Membership.GetUser(User.Identity.Name).ProviderUserKey)
         conn.Open()
         cmd.ExecuteNonQuery()

@@ -31,11 +31,9 @@ Public Class maintenanceGalleryAdd
         ' suffix stays Nothing when no file was attached or the file would not decode as an image,
         ' and that case shows the alert.
         If suffix IsNot Nothing Then
-            Dim imageID As Guid
-            imageID = Guid.NewGuid
             ' A new GUID names each file, so two uploads with the same name never overwrite each
             ' other.
-            fileName = CStr(imageID.ToString() & suffix)
+            fileName = Guid.NewGuid.ToString() & suffix
             If fupimage.HasFile Then
                 fupimage.SaveAs(Server.MapPath("Pictures") & "/" & fileName)
             End If
@@ -48,7 +46,7 @@ Public Class maintenanceGalleryAdd
             command = New OleDbCommand(sql, connection)
             ' Parameters are positional under OleDb, so keep this order in step with the VALUES
             ' list.
-            command.Parameters.AddWithValue("@f1", CStr("Pictures/" & fileName))
+            command.Parameters.AddWithValue("@f1", "Pictures/" & fileName)
             command.Parameters.AddWithValue("@f2", txtimagedescription.Text)
             command.Parameters.AddWithValue("@f3", Now.Date.ToString("dd/MM/yyyy"))
             ' "t" is the current culture's short time pattern, for example "14:05" or "2:05 PM".
@@ -70,8 +68,7 @@ Public Class maintenanceGalleryAdd
     ''' </summary>
     Public Function getSuffix(ByVal fn As String)
         Dim parts() As String = fn.Split(".")
-        Dim lastIndex As Integer = parts.Length - 1
-        Dim ext As String = parts(lastIndex)
+        Dim ext As String = parts(parts.Length - 1)
         Return "." & ext
     End Function
     ''' <summary>

@@ -24,7 +24,7 @@ Public Class maintenancePostsAdd
             command.Parameters.AddWithValue("@f2", Now.Date.ToString("dd/MM/yyyy"))
             command.Parameters.AddWithValue("@f3", DateTime.Now.ToString("t"))
             ' Membership.GetUser returns Nothing for an unknown name, which makes this line throw.
-            command.Parameters.AddWithValue("@f4", (Membership.GetUser(User.Identity.Name).ProviderUserKey))
+            command.Parameters.AddWithValue("@f4", Membership.GetUser(User.Identity.Name).ProviderUserKey)
             command.Parameters.AddWithValue("@f5", Request.QueryString("id"))
 
             connection.Open()
@@ -54,7 +54,7 @@ Public Class maintenancePostsAdd
         ' catch shows 0.
         Try
             If IsDBNull(reader("AvgOfRating")) = False Then
-                lblAverageRatings.Text = (reader("AvgOfRating"))
+                lblAverageRatings.Text = reader("AvgOfRating")
             End If
         Catch ex As Exception
             lblAverageRatings.Text = 0
@@ -92,7 +92,7 @@ Public Class maintenancePostsAdd
         Dim deleteConnection As New OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
         deleteConnection.Open()
         Dim deletecommand As New OleDbCommand(delete, deleteConnection)
-        deletecommand.Parameters.AddWithValue("@f1", (Membership.GetUser(User.Identity.Name).ProviderUserKey))
+        deletecommand.Parameters.AddWithValue("@f1", Membership.GetUser(User.Identity.Name).ProviderUserKey)
         ' Bound by position, this value fills the second placeholder, MaintenanceDiscussionID.
         deletecommand.Parameters.AddWithValue("@f3", Request.QueryString("id"))
         deletecommand.ExecuteNonQuery()
@@ -106,7 +106,7 @@ Public Class maintenancePostsAdd
         connection.Open()
         Dim command As New OleDbCommand(addRating, connection)
         command.Parameters.AddWithValue("@f1", Rating1.CurrentRating)
-        command.Parameters.AddWithValue("@f2", (Membership.GetUser(User.Identity.Name).ProviderUserKey))
+        command.Parameters.AddWithValue("@f2", Membership.GetUser(User.Identity.Name).ProviderUserKey)
         command.Parameters.AddWithValue("@f3", Request.QueryString("id"))
         command.ExecuteNonQuery()
 

@@ -50,7 +50,7 @@ Public Class postsAdd
                 lblAverageRatings.Text = CStr(readpostsRattings("AvgOfRating"))
             End If
         Catch ex As Exception
-            lblAverageRatings.Text = CStr(0)
+            lblAverageRatings.Text = "0"
         End Try
 
         readpostsRattings.Close()
